@@ -1,9 +1,10 @@
 Imports System.IO
 Imports System.Reflection
+Imports C1.Win.C1FlexGrid.Classic
 Imports ElnetoShared
 
 ''' <summary>
-''' Opens the panel as the host does and answers the modal boxes it raises as a user would.
+''' Opens the panel as the host does, and is the host for its late-bound calls.
 ''' </summary>
 Friend Class Panel
 	Implements IDisposable
@@ -21,7 +22,6 @@ Friend Class Panel
 		Application.DoEvents()
 	End Sub
 
-	' The host's part of the late-bound calls.
 	Public Sub OnStatusChange()
 		StatusChanges += 1
 	End Sub
@@ -30,21 +30,28 @@ Friend Class Panel
 		HotHelp.Add(theHotHelp)
 	End Sub
 
-	Public Function Find(Of T As Control)(ByVal name As String) As T
-		Return Window.Controls.Find(name, True)(0)
-	End Function
-
-	Public Function Grid(ByVal row As Integer, ByVal col As Integer) As String
-		Return Find(Of C1.Win.C1FlexGrid.Classic.C1FlexGridClassic)("grdConditions").Cell(0, row, col)
-	End Function
-
-	Public ReadOnly Property Rows As Integer
+	Public ReadOnly Property Grid As C1FlexGridClassic
 		Get
-			Return Find(Of C1.Win.C1FlexGrid.Classic.C1FlexGridClassic)("grdConditions").Rows
+			Return Find(Of C1FlexGridClassic)(Window, "grdConditions")
 		End Get
 	End Property
 
+	Public Function Row(ByVal index As Integer) As String()
+		Return Enumerable.Range(1, 6).Select(Function(c) Grid.Cell(CellPropertySettings.flexcpText, index, c)).ToArray()
+	End Function
+
+	''' <summary>
+	''' Clicks Add or Edit and returns the rule dialog it opens.
+	''' </summary>
+	Public Function OpenRule(ByVal button As String) As frmModify
+		Click(Window, button)
+		Return Application.OpenForms.OfType(Of frmModify)().Single()
+	End Function
+
 	Public Sub Dispose() Implements IDisposable.Dispose
+		For Each dialog As frmModify In Application.OpenForms.OfType(Of frmModify)().ToList()
+			dialog.Dispose()
+		Next
 		Window.Dispose()
 	End Sub
 
@@ -53,7 +60,8 @@ Friend Class Panel
 	End Sub
 
 	''' <summary>
-	''' A rules file of the given rules, each "conditionType|conditionValue|actionType|actionValue|exceptionType|exceptionValue".
+	''' Writes a rules file, each rule "conditionType|conditionValue|actionType|actionValue|exceptionType|exceptionValue",
+	''' and makes it the panel's, with writing allowed.
 	''' </summary>
 	Public Shared Function RulesFile(ByVal ParamArray rules() As String) As String
 		Dim fileName As String = Path.GetTempFileName()
@@ -70,24 +78,39 @@ Friend Class Panel
 		Return fileName
 	End Function
 
+End Class
+
+Friend Module Ui
+
+	Public Function Find(Of T As Control)(ByVal owner As Control, ByVal name As String) As T
+		Return owner.Controls.Find(name, True)(0)
+	End Function
+
+	Public Sub Click(ByVal owner As Control, ByVal name As String)
+		Find(Of Button)(owner, name).PerformClick()
+	End Sub
+
 	''' <summary>
-	''' Runs the action, answering each message box it shows with its first button, and returns
-	''' their texts.
+	''' Runs the action and answers each modal window it shows: a message box with its first
+	''' button, and its text is returned; any other window with answer.
 	''' </summary>
-	Public Shared Function MessagesOf(ByVal action As Action) As List(Of String)
+	Public Function Answering(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
 		Dim texts As New List(Of String)
 		Using answerer As New Timer With {.Interval = 50}
 			AddHandler answerer.Tick, Sub()
-										  For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-											  texts.Add(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-											  box.Controls.OfType(Of Button).First().PerformClick()
+										  For Each window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+											  If window.GetType().Name = "MessageBoxForm" Then
+												  texts.Add(window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(window))
+												  window.Controls.OfType(Of Button)().First().PerformClick()
+											  Else
+												  answer(window)
+											  End If
 										  Next
 									  End Sub
 			answerer.Start()
 			action()
-			Application.DoEvents()
 		End Using
 		Return texts
 	End Function
 
-End Class
+End Module
