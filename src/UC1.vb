@@ -639,11 +639,29 @@ ErrHandler:
 		YSUtil_MsgBox(ErrString, MsgBoxStyle.OkOnly, "ComplianceCopiesProp.cmdBrowseForFile")
 	End Sub
 
+	''' <summary>
+	''' The designer's tooltips are the help of each control, keyed by the control's name.
+	''' </summary>
 	Private Sub LoadHelpText()
+		m_helpTexts = New Dictionary(Of String, String)
+		For Each thisControl As Control In New Control() {cmdAdd, cmdEdit, cmdDelete, chkAllowWrite}
+			m_helpTexts(thisControl.Name) = ToolTip1.GetToolTip(thisControl)
+		Next
 	End Sub
 
+	''' <summary>
+	''' Captions are keyed by control name. A control with no string keeps its designer text.
+	''' </summary>
 	Private Sub SetControlsWithLocalStrings()
+		For Each thisControl As Control In New Control() {C1DockingTabPage1, C1DockingTabPage2, cmdAdd, cmdEdit, cmdDelete, grpReadSettings, cmdBrowseForFile, chkAllowWrite}
+			Dim caption As String = YSUtil_GetHelpForControl(m_langStrings, thisControl.Name)
+			If caption <> "" Then thisControl.Text = caption
+		Next
+	End Sub
 
+	Private Sub Control_MouseMove(sender As Object, e As MouseEventArgs) Handles cmdAdd.MouseMove, cmdEdit.MouseMove, cmdDelete.MouseMove, chkAllowWrite.MouseMove
+		Dim controlName As String = sender.Name
+		HandleMouseMove(controlName)
 	End Sub
 
 

@@ -41,6 +41,13 @@ Friend Class Panel
 	End Function
 
 	''' <summary>
+	''' Raises the mouse move that the pointer over the control raises.
+	''' </summary>
+	Public Sub Hover(ByVal name As String)
+		GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(Of Control)(Window, name), {New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0)})
+	End Sub
+
+	''' <summary>
 	''' Clicks Add or Edit and returns the rule dialog it opens.
 	''' </summary>
 	Public Function OpenRule(ByVal button As String) As frmModify
