@@ -1,6 +1,5 @@
 ' Stand-in for ElnetoShared, the host suite's shared utility module: message boxes, the theme,
 ' the strings files of the modules, the application's title and data folder.
-Imports System.Collections.Generic
 Imports System.IO
 
 Namespace ElnetoShared

@@ -1,6 +1,5 @@
 ' Stand-in for the Redemption library's address book types, with the members that
 ' frmModify.cmdSelectAddress_Click uses. SSOutlook.SSMAPIUtils implements MAPIUtils.
-Imports System.Collections.Generic
 
 Namespace Redemption
 
