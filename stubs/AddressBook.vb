@@ -1,5 +1,5 @@
 ' Stand-in for the mail program's address book, created by the ProgId SSOutlook.SSMAPIUtils. It
-' lists the entries of Contacts.txt beside the application, one a line: "Name <address>" or an
+' lists the entries of Contacts.txt beside this DLL, one a line: "Name <address>" or an
 ' address alone.
 Imports System.IO
 Imports System.Runtime.InteropServices
@@ -26,7 +26,7 @@ Namespace SSOutlook
 			Dim cmdCancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
 			Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 64}
 
-			lstContacts.Items.AddRange(File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Contacts.txt")))
+			lstContacts.Items.AddRange(File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(SSMAPIUtils).Assembly.Location), "Contacts.txt")))
 			AddHandler cmdTo.Click, Sub()
 										picked.AddRange(lstContacts.SelectedItems.Cast(Of String)())
 										txtTo.Text = String.Join("; ", picked)

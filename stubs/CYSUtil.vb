@@ -18,11 +18,11 @@ Namespace ElnetoShared
 		End Sub
 
 		''' <summary>
-		''' Reads moduleName.lang beside the application, one key=value pair a line.
+		''' Reads moduleName.lang beside the modules' DLLs, one key=value pair a line.
 		''' </summary>
 		Public Sub YSUtil_LoadLanguageStrings(ByRef strings As Dictionary(Of String, String), ByVal moduleName As String)
 			strings = New Dictionary(Of String, String)
-			For Each line As String In File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, moduleName & ".lang"))
+			For Each line As String In File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(CYSUtil).Assembly.Location), moduleName & ".lang"))
 				Dim separator As Integer = line.IndexOf("="c)
 				If separator > 0 Then strings(line.Substring(0, separator)) = line.Substring(separator + 1)
 			Next

@@ -21,7 +21,7 @@ Public Class HotHelpTests
 
 	<Fact>
 	Public Sub CaptionsComeFromTheStringsFile()
-		Dim stringsFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ComplianceCopies.lang")
+		Dim stringsFile As String = Path.Combine(Path.GetDirectoryName(GetType(Panel).Assembly.Location), "ComplianceCopies.lang")
 		Dim strings As String = File.ReadAllText(stringsFile)
 		Panel.RulesFile()
 		Try
