@@ -33,6 +33,7 @@ Partial Public Class UC1
 
 
 	Private WithEvents m_myFrmModify As frmModify
+	Private m_addingRule As Boolean
 
 	''' <summary>
 	''' An empty control name makes HandleMouseMove clear the hot help and resend m_errorState to
@@ -78,6 +79,7 @@ ErrHandler:
 			End If
 		End If
 
+		m_addingRule = True
 		m_myFrmModify.ConditionId = grdConditions.Rows
 		' New rule defaults. Exception fields are not set here.
 		m_myFrmModify.ConditionType = 0
@@ -102,6 +104,7 @@ ErrHandler:
 			End If
 		End If
 
+		m_addingRule = False
 		m_myFrmModify.ConditionId = grdConditions.RowSel
 		Dim currConditionText As String = grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 1) 'Condition
 		m_myFrmModify.ConditionType = CRULES.FetchConditionTypeId(currConditionText)
@@ -122,6 +125,10 @@ ErrHandler:
 	Private Sub cmdDelete_Click(sender As Object, e As System.EventArgs) Handles cmdDelete.Click
 		On Error GoTo ErrHandler
 		grdConditions.RemoveItem(grdConditions.RowSel)
+		If grdConditions.Rows = 1 Then
+			cmdEdit.Enabled = False
+			cmdDelete.Enabled = False
+		End If
 
 		SetDirty()
 		m_rulesChanged = True
@@ -143,11 +150,13 @@ ErrHandler:
 							  m_myFrmModify.ActionValue & ControlChars.Tab &
 							  CRULES.FetchExceptionTypeText(m_myFrmModify.ExceptionType) & ControlChars.Tab &
 							  m_myFrmModify.ExceptionValue)
-		' Add sets ConditionId to the row count, and that is never a valid row index, so it marks
-		' a new rule. Edit sets it to RowSel. Example: header plus 3 rules gives Rows = 4, and the
-		' appended row becomes index 4.
-		If m_myFrmModify.ConditionId = grdConditions.Rows Then 'New record
+		' Add sets m_addingRule and Edit clears it, so rows deleted while the modeless form is
+		' open do not turn a new rule into an edit. Add sets ConditionId to the row count.
+		' Example: header plus 3 rules gives Rows = 4, and the appended row becomes index 4.
+		If m_addingRule Then 'New record
 			grdConditions.AddItem(text)
+			cmdEdit.Enabled = True
+			cmdDelete.Enabled = True
 		Else
 			' This writes to the currently selected row, not the row named by ConditionId, so the
 			' selection must stay on the edited row while the modeless form is open.
@@ -285,6 +294,9 @@ ErrHandler:
 		On Error GoTo ErrHandler
 
 		m_rulesChanged = False 'Set to false here so we don't consider it changed when adding/deleting rules
+		' The values loaded here are the saved ones, so their change events must not mark the
+		' panel dirty.
+		m_initializing = True
 
 		'Get value from es file and set controls
 		Dim FileLoc As String
@@ -327,8 +339,11 @@ ErrHandler:
 		Me.C1DockingTab1.SelectedIndex = 0 'Set to our first tab.
 
 
+		m_initializing = False
+		m_isDirty = False
 		Exit Sub
 ErrHandler:
+		m_initializing = False
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		Dim ErrString As String = "Error occurred.  Reason: " & Err.Description
 		YSUtil_MsgBox(ErrString, , "ComplianceCopies.LoadValues")

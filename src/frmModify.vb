@@ -125,7 +125,7 @@ Public Class frmModify
 			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(22))
 		ElseIf chkSaveByFrom.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveByFrom.Text = "" Then
 			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(44))
-		ElseIf chkSaveByFrom.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveByFrom.Text = "" Then
+		ElseIf chkSaveByAccountName.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveByAccountName.Text = "" Then
 			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(36))
 		ElseIf chkSaveBySentOnBehalfOf.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveBySentOnBehalfOf.Text = "" Then
 			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(37))
@@ -388,7 +388,9 @@ PROC_ERR:
         ElseIf optFilteringRuleCondition.Checked Then
             ' Only one condition is stored. When several boxes are checked, the last assignment
             ' wins, so the order is To, then Subject, then sent on behalf of, then From, then
-            ' account name.
+            ' account name. With none checked, the rule covers all mail.
+            m_conditionType = 0
+            m_conditionValue = ""
             If chkSaveByTo.Checked Then
                 m_conditionType = 1
                 m_conditionValue = txtSaveByTo.Text
@@ -432,6 +434,7 @@ PROC_ERR:
 
         'Set the exceptions
         m_exceptionType = 0
+        m_exceptionValue = ""
         If chkExceptionTo.Checked Then
             m_exceptionType = 1
             m_exceptionValue = txtExceptionTo.Text

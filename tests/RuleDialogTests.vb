@@ -38,7 +38,7 @@ Public Class RuleDialogTests
 			Assert.False(dialog.IsDisposed)
 
 			Find(Of TextBox)(dialog, "txtTo").Text = "a@example.com"
-			For Each condition As String() In {({"To", "21"}), ({"Subject", "22"}), ({"From", "44"}), ({"SentOnBehalfOf", "37"})}
+			For Each condition As String() In {({"To", "21"}), ({"Subject", "22"}), ({"AccountName", "36"}), ({"From", "44"}), ({"SentOnBehalfOf", "37"})}
 				Find(Of CheckBox)(dialog, "chkSaveBy" & condition(0)).CheckState = CheckState.Checked
 				Assert.Equal({strings(condition(1))}, Answering(Sub() Click(dialog, "cmdOK")))
 				Find(Of CheckBox)(dialog, "chkSaveBy" & condition(0)).CheckState = CheckState.Unchecked
