@@ -146,7 +146,7 @@ ErrHandler:
 		Dim text As String = (m_myFrmModify.ConditionId & ControlChars.Tab &
 							  CRULES.FetchConditionTypeText(m_myFrmModify.ConditionType) & ControlChars.Tab &
 							  m_myFrmModify.ConditionValue & ControlChars.Tab &
-							  CRules.FetchActionTypeText(m_myFrmModify.ActionType) & ControlChars.Tab &
+							  CRULES.FetchActionTypeText(m_myFrmModify.ActionType) & ControlChars.Tab &
 							  m_myFrmModify.ActionValue & ControlChars.Tab &
 							  CRULES.FetchExceptionTypeText(m_myFrmModify.ExceptionType) & ControlChars.Tab &
 							  m_myFrmModify.ExceptionValue)
@@ -492,7 +492,7 @@ ErrHandler:
 		Dim conditionTypeId As Integer
 		Dim conditionType As String
 		Dim conditionValue As String
-		Dim actionTypeId As String
+		Dim actionTypeId As Integer
 		Dim action As String
 		Dim actionValue As String
 		Dim exceptionTypeId As Integer
@@ -512,17 +512,17 @@ ErrHandler:
 			id = CType(aRuleNode.ChildNodes(0).InnerText, Integer)
 			conditionTypeId = CType(aRuleNode.ChildNodes(1).InnerText, Integer)
 			conditionValue = aRuleNode.ChildNodes(2).InnerText
-			actionTypeId = aRuleNode.ChildNodes(3).InnerText
+			actionTypeId = CType(aRuleNode.ChildNodes(3).InnerText, Integer)
 			actionValue = aRuleNode.ChildNodes(4).InnerText
 			exceptionTypeId = CType(aRuleNode.ChildNodes(5).InnerText, Integer)
 			exceptionValue = aRuleNode.ChildNodes(6).InnerText
 
 			conditionType = CRULES.FetchConditionTypeText(conditionTypeId)
-			action = CRULES.FetchActionTypeText(CType(actionTypeId, Integer))
+			action = CRULES.FetchActionTypeText(actionTypeId)
 			exception = CRULES.FetchExceptionTypeText(exceptionTypeId)
 
-			rowDataString = (id & Chr(9) & conditionType & Chr(9) & conditionValue & Chr(9) &
-							 action & Chr(9) & actionValue & Chr(9) & exception & Chr(9) & exceptionValue)
+			rowDataString = (id & vbTab & conditionType & vbTab & conditionValue & vbTab &
+							 action & vbTab & actionValue & vbTab & exception & vbTab & exceptionValue)
 
 
 			grdConditions.AddItem(rowDataString)
@@ -547,7 +547,7 @@ ErrHandler:
 		Dim conditionTypeId As Integer
 		Dim conditionValue As String
 		Dim action As String
-		Dim actionId As String
+		Dim actionId As Integer
 		Dim actionValue As String
 		Dim exceptionTypeId As Integer
 		Dim exception As String

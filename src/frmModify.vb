@@ -118,17 +118,17 @@ Public Class frmModify
 		' Checks run in order, and only the first failure is reported. The numeric key selects the
 		' message text through m_langStrings.
 		If txtTo.Text = "" Then
-			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(20))
+			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "20")
 		ElseIf chkSaveByTo.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveByTo.Text = "" Then
-			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(21))
+			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "21")
 		ElseIf chkSaveBySubject.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveBySubject.Text = "" Then
-			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(22))
+			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "22")
 		ElseIf chkSaveByFrom.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveByFrom.Text = "" Then
-			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(44))
+			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "44")
 		ElseIf chkSaveByAccountName.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveByAccountName.Text = "" Then
-			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(36))
+			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "36")
 		ElseIf chkSaveBySentOnBehalfOf.CheckState = System.Windows.Forms.CheckState.Checked And txtSaveBySentOnBehalfOf.Text = "" Then
-			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(37))
+			m_errorState = CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "37")
 		Else
 			'Validate is ok, clear error state.
 			m_errorState = ""
@@ -160,7 +160,7 @@ Public Class frmModify
         myMapiUtils = CreateObject("SSOutlook.SSMAPIUtils")
 
 		With myMapiUtils
-			myAddressList = .AddressBook(, CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(24)), , , 1, CYSUtil.YSUtil_GetHelpForControl(m_langStrings, CStr(25)))
+			myAddressList = .AddressBook(, CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "24"), , , 1, CYSUtil.YSUtil_GetHelpForControl(m_langStrings, "25"))
 		End With
 
 		If Not myAddressList Is Nothing Then
@@ -327,7 +327,7 @@ PROC_ERR:
         ' A hand edit makes the stored addresses stale, so Tag is cleared and only the typed text
         ' remains.
         If Not m_initializing And Not m_inToClick Then
-            txtTo.Tag = CObj("")
+            txtTo.Tag = ""
         End If
         SetDirty()
     End Sub
@@ -531,8 +531,8 @@ PROC_ERR:
 
         ' Tag is set after Text because setting Text raises txtTo_TextChanged, which can reset Tag
         ' to empty.
-        txtTo.Text = CStr(m_actionValue)
-        txtTo.Tag = CStr(m_actionValue)
+        txtTo.Text = m_actionValue
+        txtTo.Tag = m_actionValue
 
         clickedID = 24
 
