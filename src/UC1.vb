@@ -40,8 +40,7 @@ Partial Public Class UC1
 	''' the host.
 	''' </summary>
 	Private Sub RefreshErrorState()
-		Dim temp As String = ""
-		Me.HandleMouseMove(temp)
+		Me.HandleMouseMove("")
 	End Sub
 
 	Private Sub SetDirty()
@@ -161,14 +160,11 @@ ErrHandler:
 			' This writes to the currently selected row, not the row named by ConditionId, so the
 			' selection must stay on the edited row while the modeless form is open.
 			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 0) = m_myFrmModify.ConditionId 'Id
-			Dim s As String = CRULES.FetchConditionTypeText(m_myFrmModify.ConditionType)
-			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 1) = s 'Condition
+			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 1) = CRULES.FetchConditionTypeText(m_myFrmModify.ConditionType) 'Condition
 			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 2) = m_myFrmModify.ConditionValue 'Condition Value
-			s = CRULES.FetchActionTypeText(m_myFrmModify.ActionType)
-			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 3) = s 'Action
+			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 3) = CRULES.FetchActionTypeText(m_myFrmModify.ActionType) 'Action
 			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 4) = m_myFrmModify.ActionValue 'Action Value
-			s = CRULES.FetchExceptionTypeText(m_myFrmModify.ExceptionType)
-			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 5) = s 'Exception type
+			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 5) = CRULES.FetchExceptionTypeText(m_myFrmModify.ExceptionType) 'Exception type
 			grdConditions.Cell(CellPropertySettings.flexcpText, grdConditions.RowSel, 6) = m_myFrmModify.ExceptionValue 'Exception value
 		End If
 		SetDirty()
@@ -639,8 +635,7 @@ ErrHandler:
 			' Only an existing file can be chosen. The path is stored only on Apply.
 			.CheckFileExists = True
 
-			Dim temp As DialogResult = .ShowDialog()
-			If temp = DialogResult.OK Then
+			If .ShowDialog() = DialogResult.OK Then
 				txtFileLocation.Text = OpenFileDialog1.FileName
 				SetDirty()
 				MsgBox("Outlook will need to be restarted in order to load these conditions.", MsgBoxStyle.OkOnly, "Compliance Copies")
@@ -683,9 +678,7 @@ ErrHandler:
 	Private Sub HandleMouseMove(ByRef theControlName As String)
 		Dim theHotHelp As String = ""
 
-		Dim hostExists As Boolean = m_host IsNot Nothing
-
-		If hostExists = True Then
+		If m_host IsNot Nothing Then
 
 			If theControlName = "" Then
 

@@ -212,7 +212,6 @@ Public Class frmModify
 
     Private Sub SetDirty()
         'Only set it to dirty if we're past the screen init phase
-        Dim myErr As Boolean = False
 
         On Error GoTo PROC_ERR
 
@@ -227,7 +226,6 @@ PROC_EXIT:
 
 PROC_ERR:
         CYSUtil.YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "ComplianceCopies.SetDirty")
-        myErr = True
         Resume PROC_EXIT
 
     End Sub
@@ -474,73 +472,55 @@ PROC_ERR:
     End Sub
 
     Private Sub frmModify_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim frmSender As Object
-        Dim clickedID As Integer
-
         'Set the form to the current style
-        frmSender = Me
-        CYSUtil.YSUtil_SetTheme(frmSender)
-
-        clickedID = 8
+        CYSUtil.YSUtil_SetTheme(Me)
 
         'Set up conditions
         If m_conditionType = 0 Then
-            clickedID = 9
             optFilteringRuleAll.Checked = True
         End If
 
         ' Setting the text or checkbox here raises the change handlers, which also tick the box,
         ' select conditional mode and call SetDirty.
         If m_conditionType = 1 Then
-            clickedID = 10
             optFilteringRuleCondition.Checked = True
             chkSaveByTo.Checked = True
             txtSaveByTo.Text = m_conditionValue
         End If
 
         If m_conditionType = 2 Then
-            clickedID = 11
             optFilteringRuleCondition.Checked = True
             chkSaveBySubject.Checked = True
             txtSaveBySubject.Text = m_conditionValue
         End If
 
         If m_conditionType = 3 Then
-            clickedID = 12
             optFilteringRuleCondition.Checked = True
             chkSaveByAccountName.Checked = True
             txtSaveByAccountName.Text = m_conditionValue
         End If
 
         If m_conditionType = 4 Then
-            clickedID = 13
             optFilteringRuleCondition.Checked = True
             chkSaveByFrom.Checked = True
             txtSaveByFrom.Text = m_conditionValue
         End If
 
         If m_conditionType = 5 Then
-            clickedID = 14
             optFilteringRuleCondition.Checked = True
             chkSaveBySentOnBehalfOf.Checked = True
             txtSaveBySentOnBehalfOf.Text = m_conditionValue
         End If
 
         'Set up actions
-        clickedID = 22
-
         ' Tag is set after Text because setting Text raises txtTo_TextChanged, which can reset Tag
         ' to empty.
         txtTo.Text = m_actionValue
         txtTo.Tag = m_actionValue
 
-        clickedID = 24
-
         If m_actionType = 2 Then
             chkBlindCopy.CheckState = System.Windows.Forms.CheckState.Checked
         End If
-
-        clickedID = 26
 
         'Set up Exceptions
         If m_exceptionType = 6 Then
