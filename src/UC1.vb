@@ -295,18 +295,18 @@ ErrHandler:
 		m_initializing = True
 
 		'Get value from es file and set controls
-		Dim FileLoc As String
-		Dim fileLoc2 As String
+		Dim defaultFileLoc As String
+		Dim fileLoc As String
 
 		Dim expandedPath As Boolean = False
-		FileLoc = YSUtil_GetAppDataFolder(expandedPath) & "ComplianceCopiesSettings.xml"
+		defaultFileLoc = YSUtil_GetAppDataFolder(expandedPath) & "ComplianceCopiesSettings.xml"
 
 		' The registry value takes precedence over the default app data path. LoadXMLFile and
 		' SaveXMLFile read the registry again rather than txtFileLocation, so a new path takes
 		' effect only after Apply stores it.
-		fileLoc2 = GetSetting(YSUtil_GetAppTitle(), "ComplianceCopies", "FileSettingsLocation", FileLoc)
+		fileLoc = GetSetting(YSUtil_GetAppTitle(), "ComplianceCopies", "FileSettingsLocation", defaultFileLoc)
 
-		txtFileLocation.Text = fileLoc2
+		txtFileLocation.Text = fileLoc
 
 		' Apply stores Checked.ToString(), "True" or "False", which converts back here. On first
 		' run the default allows writing.
@@ -434,14 +434,14 @@ ErrHandler:
 		On Error GoTo ErrHandler
 
 		Dim expandedPath As Boolean = False
-		Dim FileLoc As String = YSUtil_GetAppDataFolder(expandedPath) & "ComplianceCopiesSettings.xml"
-		Dim FileLoc2 As String
-		FileLoc2 = GetSetting(YSUtil_GetAppTitle(), "ComplianceCopies", "FileSettingsLocation", FileLoc)
+		Dim defaultFileLoc As String = YSUtil_GetAppDataFolder(expandedPath) & "ComplianceCopiesSettings.xml"
+		Dim fileLoc As String
+		fileLoc = GetSetting(YSUtil_GetAppTitle(), "ComplianceCopies", "FileSettingsLocation", defaultFileLoc)
 
 		' An empty location skips reading and returns False, leaving only the header row.
-		If FileLoc2 = "" Then Exit Function
+		If fileLoc = "" Then Exit Function
 
-		Dim strmRead As New System.IO.StreamReader(FileLoc2)
+		Dim strmRead As New System.IO.StreamReader(fileLoc)
 
 		Dim xmlContents As String = strmRead.ReadToEnd()
 
@@ -594,15 +594,15 @@ ErrHandler:
 		On Error GoTo ErrHandler
 
 		Dim expandedPath As Boolean = False
-		Dim FileLoc As String = YSUtil_GetAppDataFolder(expandedPath) & "ComplianceCopiesSettings.xml"
-		Dim FileLoc2 As String
-		FileLoc2 = GetSetting(YSUtil_GetAppTitle(), "ComplianceCopies", "FileSettingsLocation", FileLoc)
+		Dim defaultFileLoc As String = YSUtil_GetAppDataFolder(expandedPath) & "ComplianceCopiesSettings.xml"
+		Dim fileLoc As String
+		fileLoc = GetSetting(YSUtil_GetAppTitle(), "ComplianceCopies", "FileSettingsLocation", defaultFileLoc)
 
-		WriteToLog("SaveXMLFile", "Saving file to " & FileLoc2, False)
+		WriteToLog("SaveXMLFile", "Saving file to " & fileLoc, False)
 		Dim objStreamWriter As System.IO.StreamWriter
 		' False overwrites the file instead of appending. The writer uses UTF-8, matching the
 		' declaration in the header.
-		objStreamWriter = My.Computer.FileSystem.OpenTextFileWriter(FileLoc2, False)
+		objStreamWriter = My.Computer.FileSystem.OpenTextFileWriter(fileLoc, False)
 		objStreamWriter.Write(xmlContent)
 		objStreamWriter.Flush()
 		objStreamWriter.Close()
@@ -611,11 +611,11 @@ ErrHandler:
 
 ErrHandler:
 		Dim text As String = Err.Description
-		Dim ErrString As String = ("Warning: Could not write to file '" & FileLoc2 & "'.  Reason: " & text)
+		Dim ErrString As String = ("Warning: Could not write to file '" & fileLoc & "'.  Reason: " & text)
 		YSUtil_MsgBox(ErrString, , "ComplianceCopies.SaveXMLFile")
 		' Returns False after both messages, so Apply keeps the dirty flags.
 		Err.Clear()
-		MsgBox("Could not write to file '" & FileLoc2 & "'.  Reason: " & text, , "Compliance Copies")
+		MsgBox("Could not write to file '" & fileLoc & "'.  Reason: " & text, , "Compliance Copies")
 
 		Return False
 	End Function
